@@ -276,7 +276,7 @@ Public Class MainForm
             Catch ex As Exception
                     ' if anything goes wrong, just leave it off
             End Try
-            Dim Secret As String = SCXFile.local_auth.psk
+            Dim Secret As String = SCXFile.local_auth.psk.secret
             tbDNSSuffix.Text = SCXFile.domain_suffix
             ' The file has no field of its own for this switch; it is on exactly when the suffix
             ' text is not empty.

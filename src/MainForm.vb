@@ -409,7 +409,7 @@ Public Class MainForm
 
             ' Add the heartbeat IP if it's not already in there, and 
             ' Tunnel All is disabled
-            If (cbHeartbeat.Checked) And (Not lvNetworks.Items.Contains(New ListViewItem(TunnelAllIP, 0))) AndAlso Not lvNetworks.Items.Contains(New ListViewItem(HeartbeatMagicIP, 0)) Then
+            If (cbHeartbeat.Checked) And (Not HasNetwork(TunnelAllIP)) AndAlso Not HasNetwork(HeartbeatMagicIP) Then
                 ' AddNetwork never puts the heartbeat network in the list, so when the Heartbeat
                 ' switch is on it is appended here as the last entry.
                 ReDim Preserve networks(networks.Count)
@@ -459,7 +459,7 @@ Public Class MainForm
     Private Sub btnOpen_Click(sender As Object, e As EventArgs) Handles btnOpen.Click
         Dim oOpenDialog As OpenFileDialog = New OpenFileDialog
         oOpenDialog.Filter = "Evtenia Connect File|*.tgb;*.ini;*.scx"
-        oOpenDialog.InitialDirectory = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "Downloads")
+        oOpenDialog.InitialDirectory = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "Downloads")
         If oOpenDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' The result replaces SCXFile before the check. A failed conversion therefore leaves
             ' SCXFile as Nothing while the previous profile stays on screen, and SaveSCX builds a
@@ -467,9 +467,14 @@ Public Class MainForm
             SCXFile = SCX.File.ConvertToSCX(oOpenDialog.FileName)
             If Not SCXFile Is Nothing Then
                 Me.lblStatus.Text = String.Format("Opened {0}", oOpenDialog.FileName)
-                ' Loading before SetLoadView means the panels appear already filled.
-                LoadSCX()
-                SetLoadView(True)
+                ' Loading before SetLoadView means the panels appear already filled. A profile that
+                ' LoadSCX could copy only in part is not shown, so it cannot be saved half-loaded.
+                If LoadSCX() Then
+                    SetLoadView(True)
+                Else
+                    SetLoadView(False)
+                    Me.lblStatus.Text = String.Format("Cannot open {0}", oOpenDialog.FileName)
+                End If
             End If
         End If
     End Sub
@@ -627,7 +632,7 @@ Public Class MainForm
         ' Special case: if the user clicked on a disabled tunnel all with
         ' no networks, give a hint about networks
         If cbTunnelAll.Checked = True And lvNetworks.Items.Count = 0 Then
-            ttHelp.Show("Add items to the networks list, to disable Tunnel All", cbTunnelAll, 5)
+            ttHelp.Show("Add items to the networks list, to disable Tunnel All", cbTunnelAll, 5000)
         End If
     End Sub
 
@@ -722,7 +727,7 @@ Public Class MainForm
 
     ''' <summary>
     ''' Only the first dropped file is opened. As with Open, a failed conversion leaves SCXFile as
-    ''' Nothing and the current view unchanged.
+    ''' Nothing and the current view unchanged, and a profile that fails to load is not shown.
     ''' </summary>
     Private Sub HandleDragDrop(sender As Object, e As DragEventArgs) Handles MyBase.DragDrop
 
@@ -732,8 +737,12 @@ Public Class MainForm
         SCXFile = SCX.File.ConvertToSCX(files(0))
             If Not SCXFile Is Nothing Then
             Me.lblStatus.Text = String.Format("Opened {0}", files(0))
-                LoadSCX()
-                SetLoadView(True)
+                If LoadSCX() Then
+                    SetLoadView(True)
+                Else
+                    SetLoadView(False)
+                    Me.lblStatus.Text = String.Format("Cannot open {0}", files(0))
+                End If
             End If
     End Sub
 

@@ -54,6 +54,8 @@ Public Class File
         Using reader As StreamReader = proc.StandardOutput
             result = reader.ReadToEnd
         End Using
+        proc.WaitForExit()
+        proc.Dispose()
         Return result
     End Function
 
@@ -67,11 +69,16 @@ Public Class File
         ' Success is judged only by this text in the converter's standard output.
         If result.Contains(" converted from ") = True Then
             'Converted ok
-            Return Open(OutputFile)
+            Try
+                Return Open(OutputFile)
+            Finally
+                System.IO.File.Delete(OutputFile)
+            End Try
 
         Else
             'something failed
             MsgBox(String.Format("Cannot convert {1}{0}Output: {2}{0}Error: {3}{0}Arguments: {4}", vbCrLf, Filename, OutputFile, result, args), vbExclamation)
+            System.IO.File.Delete(OutputFile)
             Return Nothing
         End If
 
@@ -103,7 +110,8 @@ Public Class File
     End Function
 
     ''' <summary>
-    ''' Write failures come back as False rather than as an exception.
+    ''' Write and serialization failures come back as False rather than as an exception, and a
+    ''' failed serialization writes nothing.
     ''' </summary>
     Public Function Save(Filename As String) As Boolean
         Try
@@ -126,7 +134,7 @@ Public Class File
         Try
             Return MakePrettyJson(Js.Serialize(Me))
         Catch ex As Exception
-            Return ex.ToString
+            Throw
         End Try
 
     End Function

@@ -28,5 +28,9 @@ Public Class ProfileTests
         Assert.AreEqual("s", opened.local_auth.psk.secret)
         Assert.AreEqual(saved.ToJson(), opened.ToJson())
         Assert.IsFalse(saved.Save(Path.Combine(fileName, "x.scx")))
+        ' Past the serializer's MaxJsonLength nothing is written.
+        saved.favicon = New String("A"c, 3000000)
+        Assert.IsFalse(saved.Save(fileName))
+        Assert.AreEqual(opened.ToJson(), File.ReadAllText(fileName))
     End Sub
 End Class

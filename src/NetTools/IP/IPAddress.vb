@@ -251,6 +251,8 @@ Namespace NetTools.IP
         End Function
 
         Public Function GetFirstNetworkIP(ByVal Netmask As IPAddress) As IPAddress
+            ' A /32 network holds just its own address.
+            If Netmask.MaskSize = 32 Then Return GetNetworkAddress(Netmask)
             Return New IPAddress(GetNetworkAddress(Netmask).IntegerAddress + 1)
         End Function
         Public Function GetFirstNetworkIP(ByVal Netmask As String) As IPAddress
@@ -264,6 +266,7 @@ Namespace NetTools.IP
         End Function
 
         Public Function GetLastNetworkIP(ByVal Netmask As IPAddress) As IPAddress
+            If Netmask.MaskSize = 32 Then Return GetBroadcastAddress(Netmask)
             Return New IPAddress(GetBroadcastAddress(Netmask).IntegerAddress - 1)
         End Function
         Public Function GetLastNetworkIP(ByVal Netmask As String) As IPAddress

@@ -17,6 +17,7 @@ Public Class NetToolsTests
         Dim host As New Network("10.1.2.3/32")
         Assert.AreEqual("10.1.2.3", host.FirstIP.ToString())
         Assert.AreEqual("10.1.2.3", host.LastIP.ToString())
+        Assert.AreEqual("10.1.2.2", New Network("10.1.2.3/31").FirstIP.ToString())
         Assert.IsTrue(net.Equals(New Network("192.168.1.0", "255.255.255.0")))
         Assert.IsTrue(net.Equals("192.168.1.0/24"))
         Assert.IsFalse(net.Equals(New Network("192.168.1.0/25")))

@@ -251,8 +251,8 @@ Namespace NetTools.IP
         End Function
 
         Public Function GetFirstNetworkIP(ByVal Netmask As IPAddress) As IPAddress
-            ' A /32 network holds just its own address.
-            If Netmask.MaskSize = 32 Then Return GetNetworkAddress(Netmask)
+            ' A /32 network holds just its own address, and a /31 link uses both of its two.
+            If Netmask.MaskSize >= 31 Then Return GetNetworkAddress(Netmask)
             Return New IPAddress(GetNetworkAddress(Netmask).IntegerAddress + 1)
         End Function
         Public Function GetFirstNetworkIP(ByVal Netmask As String) As IPAddress
@@ -266,7 +266,7 @@ Namespace NetTools.IP
         End Function
 
         Public Function GetLastNetworkIP(ByVal Netmask As IPAddress) As IPAddress
-            If Netmask.MaskSize = 32 Then Return GetBroadcastAddress(Netmask)
+            If Netmask.MaskSize >= 31 Then Return GetBroadcastAddress(Netmask)
             Return New IPAddress(GetBroadcastAddress(Netmask).IntegerAddress - 1)
         End Function
         Public Function GetLastNetworkIP(ByVal Netmask As String) As IPAddress

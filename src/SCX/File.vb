@@ -131,11 +131,8 @@ Public Class File
         Js.RegisterConverters(New JavaScriptConverter() {New NullPropertiesConverter()})
 
 
-        Try
-            Return MakePrettyJson(Js.Serialize(Me))
-        Catch ex As Exception
-            Throw
-        End Try
+        ' A serialization failure reaches the caller; Save then returns False and writes nothing.
+        Return MakePrettyJson(Js.Serialize(Me))
 
     End Function
     Private Class NullPropertiesConverter

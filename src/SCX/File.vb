@@ -143,13 +143,11 @@ Public Class File
 
         Public Overrides Function Serialize(obj As Object, serializer As JavaScriptSerializer) As IDictionary(Of String, Object)
             Dim result As New Dictionary(Of String, Object)()
-            For Each propertyInfo As System.Reflection.PropertyInfo In obj.[GetType](). _
-                GetProperties()
+            For Each propertyInfo As System.Reflection.PropertyInfo In obj.GetType().GetProperties()
                 ' With a converter in place, the serializer uses this dictionary as returned, so
                 ' ScriptIgnore has to be honoured here.
-                Dim hasIgnoreAttribute As Boolean = propertyInfo.IsDefined(GetType(System.Web.Script.Serialization.ScriptIgnoreAttribute), True)
-                Dim value As Object = propertyInfo.GetValue(obj, _
-                  System.Reflection.BindingFlags.[Public], Nothing, Nothing, Nothing)
+                Dim hasIgnoreAttribute As Boolean = propertyInfo.IsDefined(GetType(ScriptIgnoreAttribute), True)
+                Dim value As Object = propertyInfo.GetValue(obj, System.Reflection.BindingFlags.Public, Nothing, Nothing, Nothing)
                 ' Only add non-null property values.
                 If value IsNot Nothing AndAlso Not hasIgnoreAttribute Then
                     result.Add(propertyInfo.Name, value)
@@ -203,26 +201,21 @@ Public Class File
                     sb.Append(c)
                     sb.Append(vbCrLf)
                     sb.Append(indentstring, indent)
-                    Exit Select
                 Case "["c, "{"c
                     sb.Append(c)
                     sb.Append(vbCrLf)
-                    ' Interlocked returns the updated count, so the line after an opening bracket
-                    ' is one level deeper and a closing bracket sits one level shallower.
-                    sb.Append(indentstring, System.Threading.Interlocked.Increment(indent))
-                    Exit Select
+                    indent += 1
+                    sb.Append(indentstring, indent)
                 Case "]"c, "}"c
                     sb.Append(vbCrLf)
-                    sb.Append(indentstring, System.Threading.Interlocked.Decrement(indent))
+                    indent -= 1
+                    sb.Append(indentstring, indent)
                     sb.Append(c)
-                    Exit Select
                 Case ":"c
                     sb.Append(c)
                     sb.Append(vbTab)
-                    Exit Select
                 Case Else
                     sb.Append(c)
-                    Exit Select
             End Select
         Next
         Return sb.ToString()

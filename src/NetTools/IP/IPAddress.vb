@@ -41,9 +41,7 @@ Namespace NetTools.IP
                 End Try
             End Set
             Get
-                Dim Address As Byte()
-                Address = _RawAddress
-                Return (Convert.ToInt64(Address(0)) << 24) + (Convert.ToInt64(Address(1)) << 16) + (Convert.ToInt64(Address(2)) << 8) + Convert.ToInt64(Address(3))
+                Return (Convert.ToInt64(_RawAddress(0)) << 24) + (Convert.ToInt64(_RawAddress(1)) << 16) + (Convert.ToInt64(_RawAddress(2)) << 8) + Convert.ToInt64(_RawAddress(3))
             End Get
         End Property
 
@@ -460,7 +458,6 @@ Namespace NetTools.IP
                 Dim Networks As Network() = {}
                 For Each objItem In NetworkInterface.GetAllNetworkInterfaces
                     Dim LocalUnicastAddresses As UnicastIPAddressInformationCollection = objItem.GetIPProperties.UnicastAddresses
-                    Dim Props As IPInterfaceProperties = objItem.GetIPProperties
                     For Each Addr As UnicastIPAddressInformation In LocalUnicastAddresses
                         If Addr.Address.AddressFamily.Equals(Net.Sockets.AddressFamily.InterNetwork) Then
                             Dim ConvNet As Network

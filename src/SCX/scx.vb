@@ -29,9 +29,9 @@ Namespace SCX
             Me.psk = psk
             Me.eap = eap
         End Sub
-        Public Sub New(pubkey As Pubkey, Xauth As Xauth)
+        Public Sub New(pubkey As Pubkey, xauth As Xauth)
             Me.pubkey = pubkey
-            Me.xauth = Xauth
+            Me.xauth = xauth
         End Sub
         Public Sub New(pubkey As Pubkey, eap As Eap)
             Me.pubkey = pubkey

@@ -504,7 +504,7 @@ Public Class MainForm
     ''' setting Checked back to True re-enters this handler, and both runs leave the list disabled.
     ''' The image index then follows the state: 1 is the "On" picture of ilSwitches and 0 is "Off".
     ''' </summary>
-    Private Sub cbHeartbeat_CheckedChanged(sender As Object, e As EventArgs) Handles cbOTP.CheckedChanged, cbDNSSuffix.CheckedChanged, cbTunnelAll.CheckedChanged, cbAutoConnect.CheckedChanged, cbHeartbeat.CheckedChanged, cbAllowSave.CheckedChanged, cbLogonScript.CheckedChanged
+    Private Sub HandleCheckedChanged(sender As Object, e As EventArgs) Handles cbOTP.CheckedChanged, cbDNSSuffix.CheckedChanged, cbTunnelAll.CheckedChanged, cbAutoConnect.CheckedChanged, cbHeartbeat.CheckedChanged, cbAllowSave.CheckedChanged, cbLogonScript.CheckedChanged
         Dim cb As CheckBox = CType(sender, CheckBox)
         If cb.Name.Equals(cbAutoConnect.Name) Then
             tbAutoConnectName.Visible = cb.Checked
@@ -640,7 +640,7 @@ Public Class MainForm
 
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles cbDNSSuffix.CheckedChanged
+    Private Sub cbDNSSuffix_CheckedChanged(sender As Object, e As EventArgs) Handles cbDNSSuffix.CheckedChanged
 
     End Sub
 
@@ -674,7 +674,7 @@ Public Class MainForm
     ''' <summary>
     ''' Every control listed here needs a Case; one without shows its own Name as the hover text.
     ''' </summary>
-    Private Sub cbTunnelAll_MouseHover(sender As Object, e As EventArgs) Handles cbTunnelAll.MouseHover, cbOTP.MouseHover, cbAutoConnect.MouseHover, cbAllowSave.MouseHover, cbHeartbeat.MouseHover, cbLogonScript.MouseHover, lvNetworks.MouseHover, tbAddNet.MouseHover, tbAutoConnectName.MouseHover, tbDNSSuffix.MouseHover, tbHostname.MouseHover, tbName.MouseHover, cbDNSSuffix.MouseHover
+    Private Sub HandleMouseHover(sender As Object, e As EventArgs) Handles cbTunnelAll.MouseHover, cbOTP.MouseHover, cbAutoConnect.MouseHover, cbAllowSave.MouseHover, cbHeartbeat.MouseHover, cbLogonScript.MouseHover, lvNetworks.MouseHover, tbAddNet.MouseHover, tbAutoConnectName.MouseHover, tbDNSSuffix.MouseHover, tbHostname.MouseHover, tbName.MouseHover, cbDNSSuffix.MouseHover
         Select Case CType(sender, Control).Name
             Case tbName.Name
                 lblHover.Text = "This is the name that will appear in Evtenia Connect when the policy is imported. Enter a name"
@@ -709,7 +709,7 @@ Public Class MainForm
 
     End Sub
 
-    Private Sub cbTunnelAll_MouseLeave(sender As Object, e As EventArgs) Handles cbTunnelAll.MouseLeave, cbOTP.MouseLeave, cbAutoConnect.MouseLeave, cbAllowSave.MouseLeave, cbHeartbeat.MouseLeave, cbLogonScript.MouseLeave, lvNetworks.MouseLeave, tbAddNet.MouseLeave, tbAutoConnectName.MouseLeave, tbDNSSuffix.MouseLeave, tbHostname.MouseLeave, tbName.MouseLeave, cbDNSSuffix.MouseLeave
+    Private Sub HandleMouseLeave(sender As Object, e As EventArgs) Handles cbTunnelAll.MouseLeave, cbOTP.MouseLeave, cbAutoConnect.MouseLeave, cbAllowSave.MouseLeave, cbHeartbeat.MouseLeave, cbLogonScript.MouseLeave, lvNetworks.MouseLeave, tbAddNet.MouseLeave, tbAutoConnectName.MouseLeave, tbDNSSuffix.MouseLeave, tbHostname.MouseLeave, tbName.MouseLeave, cbDNSSuffix.MouseLeave
         lblHover.Text = "Welcome to Evtenia Connect!" & vbNewLine & vbNewLine & "Hover over items for help"
     End Sub
 

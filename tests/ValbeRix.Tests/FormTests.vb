@@ -129,9 +129,9 @@ Public Class FormTests
     <Test>
     Public Sub HoverExplainsTheControlThenWelcomesAgain()
         form = ShownForm()
-        CallPrivate(form, "cbTunnelAll_MouseHover", form.tbHostname, EventArgs.Empty)
+        CallPrivate(form, "HandleMouseHover", form.tbHostname, EventArgs.Empty)
         StringAssert.StartsWith("This is the hostname or IP address", form.lblHover.Text)
-        CallPrivate(form, "cbTunnelAll_MouseLeave", form.tbHostname, EventArgs.Empty)
+        CallPrivate(form, "HandleMouseLeave", form.tbHostname, EventArgs.Empty)
         StringAssert.StartsWith("Welcome to", form.lblHover.Text)
     End Sub
 

@@ -272,9 +272,9 @@ Public Class MainForm
             cbLogonScript.Checked = SCXFile.run_logon_script
             ' A failure here keeps the switch's current state instead of ending the whole load.
             Try
-                    cbAutoConnect.Checked = SCXFile.auto_connect.enabled
+                cbAutoConnect.Checked = SCXFile.auto_connect.enabled
             Catch ex As Exception
-                    ' if anything goes wrong, just leave it off
+                ' if anything goes wrong, just leave it off
             End Try
             Dim Secret As String = SCXFile.local_auth.psk.secret
             tbDNSSuffix.Text = SCXFile.domain_suffix
@@ -731,19 +731,19 @@ Public Class MainForm
     ''' </summary>
     Private Sub HandleDragDrop(sender As Object, e As DragEventArgs) Handles MyBase.DragDrop
 
-        Dim files = CType(e.Data.GetData(DataFormats.FileDrop),  String())
+        Dim files = CType(e.Data.GetData(DataFormats.FileDrop), String())
 
         ' convert to something we can use then...
         SCXFile = SCX.File.ConvertToSCX(files(0))
-            If Not SCXFile Is Nothing Then
+        If Not SCXFile Is Nothing Then
             Me.lblStatus.Text = String.Format("Opened {0}", files(0))
-                If LoadSCX() Then
-                    SetLoadView(True)
-                Else
-                    SetLoadView(False)
-                    Me.lblStatus.Text = String.Format("Cannot open {0}", files(0))
-                End If
+            If LoadSCX() Then
+                SetLoadView(True)
+            Else
+                SetLoadView(False)
+                Me.lblStatus.Text = String.Format("Cannot open {0}", files(0))
             End If
+        End If
     End Sub
 
 

@@ -66,21 +66,20 @@ Public Class File
         If Filename.Contains(" ") = True Then Filename = """" & Filename & """"
         Dim args As String = String.Format("{0} {1}", Filename, String.Format("""{0}""", OutputFile))
         Dim result As String = RunProcess(Path.Combine(Application.StartupPath, "scconvert.exe"), args)
-        ' Success is judged only by this text in the converter's standard output.
-        If result.Contains(" converted from ") = True Then
-            'Converted ok
-            Try
+        Try
+            ' Success is judged only by this text in the converter's standard output.
+            If result.Contains(" converted from ") = True Then
+                'Converted ok
                 Return Open(OutputFile)
-            Finally
-                System.IO.File.Delete(OutputFile)
-            End Try
 
-        Else
-            'something failed
-            MsgBox(String.Format("Cannot convert {1}{0}Output: {2}{0}Error: {3}{0}Arguments: {4}", vbCrLf, Filename, OutputFile, result, args), vbExclamation)
+            Else
+                'something failed
+                MsgBox(String.Format("Cannot convert {1}{0}Output: {2}{0}Error: {3}{0}Arguments: {4}", vbCrLf, Filename, OutputFile, result, args), vbExclamation)
+                Return Nothing
+            End If
+        Finally
             System.IO.File.Delete(OutputFile)
-            Return Nothing
-        End If
+        End Try
 
     End Function
 
